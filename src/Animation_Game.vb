@@ -209,6 +209,16 @@ Module Animation_Game
     Gmatrix.Sprite_Create(Row, Col)
   End Sub
 
+  ''' <summary>
+  ''' Loads one image set of a base. Nothing is skipped, so NoOfImages counts the real images.
+  ''' </summary>
+  Private Sub PopB(ByVal BaseID As Short, ByVal ImageSet As Short,
+                ByVal ParamArray Images() As Bitmap)
+    For ImageNo As Short = 1 To Images.Length
+      Bases(BaseID)(ImageSet, ImageNo) = Images(ImageNo - 1)
+    Next
+  End Sub
+
   Sub Ani_Game_BaseHit()
     ThisSprite.Hit = False
     BaseID = ThisSprite.BaseID

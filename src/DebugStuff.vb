@@ -232,6 +232,14 @@ Module DebugStuff
 
     End Sub
 
+    ''' <summary>
+    ''' One character for each sprite type in the map: UFOs U V W, shell s, bang *, bomb b,
+    ''' rocket r, gun G, houses H.
+    ''' </summary>
+    Public Function SpriteXlate(ByVal Type As Short) As String
+        Return Mid(" UVWs****brGHH", Type + 1, 1)
+    End Function
+
     Public Sub DZ(ByVal Title As String, ByVal Row As Short, ByVal Col As Short)
 
     End Sub
