@@ -18,9 +18,10 @@ Module C_ShortINI
     ByVal lpFileName As String) As Integer
 
   'Writes INI, returns OK=1 if put ok; used only by functions in C_ShortINI
+  'Key and string may be Nothing (delete), so they go as plain strings: Mono's VB string buffer fails on Nothing
   Declare Ansi Function PutINI Lib "kernel32" Alias "WritePrivateProfileStringA" _
     (ByVal lpApplicationName As String,
-    ByVal lpKeyName As String, ByVal lpString As String,
+    <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String,
     ByVal lpFileName As String) As Integer
   '-----------------------------------------------
   Sub C_CreateMyINIfolder()
