@@ -226,8 +226,8 @@ Module Non_Animation
             AniDo_Sprite_New(PublicVariables.Type, 0, 0, 0, 0, False)
             PublicVariables.ThisSprite.AllInfo_Put(Info)
             If PublicVariables.ThisSprite.UseFract Then
-               ' CShort rounds to even, so 2.5 becomes 2 and 3.5 becomes 4.
-               Gmatrix.Sprite_Create(CShort(PublicVariables.ThisSprite.RowFract), CShort(PublicVariables.ThisSprite.ColFract))
+               ' RowFract and ColFract are in hundredths of a cell, as AniDo_Move reads them.
+               Gmatrix.Sprite_Create(CShort(PublicVariables.ThisSprite.RowFract / 100), CShort(PublicVariables.ThisSprite.ColFract / 100))
             Else
                Gmatrix.Sprite_Create(PublicVariables.ThisSprite.Row, PublicVariables.ThisSprite.Col)
             End If
