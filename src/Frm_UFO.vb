@@ -231,10 +231,11 @@ Public Class Frm_UFO
 
     End Sub
     ''' <summary>
-    ''' CheckedChanged fires for the radio being cleared as well as the one being set, so this runs
-    ''' once for each tag.
+    ''' CheckedChanged fires for the radio being cleared as well as the one being set, and only the
+    ''' one being set starts the game.
     ''' </summary>
     Private Sub Rad_Menu_DiffSelect(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rad_DiffB.CheckedChanged, Rad_DiffE.CheckedChanged, Rad_DiffG.CheckedChanged
+        If Not sender.Checked Then Exit Sub
         Init_LevelRules(sender.tag)
         Menu_NewGame2()
     End Sub
