@@ -10,19 +10,20 @@ Module C_ShortINI
   Public INI_File As String
   '-----------------------------------------------------------------------------------
 
+  'Strings that are only read go as plain strings: under Mono, VB's writable string buffer fails on
+  'Nothing (delete) and on characters beyond ASCII such as "¬"
   'Reads INI and returns data; used only by functions in C_ShortINI
   Declare Ansi Function GetINI Lib "kernel32" Alias "GetPrivateProfileStringA" _
-    (ByVal lpApplicationName As String,
-    ByVal lpKeyName As String, ByVal lpDefault As String,
+    (<MarshalAs(UnmanagedType.LPStr)> ByVal lpApplicationName As String,
+    <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpDefault As String,
     ByVal lpReturnedString As String, ByVal nSize As Integer,
-    ByVal lpFileName As String) As Integer
+    <MarshalAs(UnmanagedType.LPStr)> ByVal lpFileName As String) As Integer
 
   'Writes INI, returns OK=1 if put ok; used only by functions in C_ShortINI
-  'Key and string may be Nothing (delete), so they go as plain strings: Mono's VB string buffer fails on Nothing
   Declare Ansi Function PutINI Lib "kernel32" Alias "WritePrivateProfileStringA" _
-    (ByVal lpApplicationName As String,
+    (<MarshalAs(UnmanagedType.LPStr)> ByVal lpApplicationName As String,
     <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String,
-    ByVal lpFileName As String) As Integer
+    <MarshalAs(UnmanagedType.LPStr)> ByVal lpFileName As String) As Integer
   '-----------------------------------------------
   Sub C_CreateMyINIfolder()
     Dim TimeStamp As String

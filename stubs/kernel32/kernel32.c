@@ -2,7 +2,8 @@
  * (GetPrivateProfileStringA, WritePrivateProfileStringA). It is built as libkernel32.so
  * beside UFO.exe, where Mono looks for "kernel32". Paths come in Windows form: backslashes
  * become slashes and a drive letter ("C:") stands for the filesystem root.
- * Section and key names match without regard to case. */
+ * Section and key names match without regard to case. Mono passes "Ansi" strings as UTF-8, so
+ * the count returned is of characters, not bytes. */
 #include <ctype.h>
 #include <stdio.h>
 #include <stdlib.h>
@@ -109,11 +110,13 @@ int GetPrivateProfileStringA(const char *Sect, const char *Key, const char *Defa
     int Start = FindSection(Sect);
     if (Start >= 0 && FindKey(Start, Key, Value) >= 0) Answer = Value;
     if (Size < 1) return 0;
-    int Len = (int)strlen(Answer);
+    int Len = (int)strlen(Answer), Chars = 0;
     if (Len > Size - 1) Len = Size - 1;
+    while (Len > 0 && (Answer[Len] & 0xC0) == 0x80) Len--; /* not inside a character */
     memcpy(Buffer, Answer, (size_t)Len);
     Buffer[Len] = 0;
-    return Len;
+    for (int I = 0; I < Len; I++) Chars += (Buffer[I] & 0xC0) != 0x80;
+    return Chars;
 }
 
 int WritePrivateProfileStringA(const char *Sect, const char *Key, const char *Value,
