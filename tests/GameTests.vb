@@ -1,0 +1,82 @@
+''' <summary>
+''' The game's rules (Game_Parameters), levels, game over and the map dump.
+''' </summary>
+Public Class GameTests
+    <SetUp> Public Sub SetUp()
+        FreshINI()
+        UserName = Nobody : Userscore = 0 : Level = 0
+    End Sub
+
+    <Test> Public Sub NewGame_GeniusGetsHarderLimitsThanBeginner()
+        Dim Limits As New Collections.Generic.Dictionary(Of String, Short())
+        For Each Choice As RadioButton In {Main().Rad_DiffB, Main().Rad_DiffG}
+            Menu_NewGame1()
+            Choice.Checked = True
+            Limits(Choice.Tag) = LevUFOs.Concat(LevUFO3).Concat(LevUFO2).Concat(LevBomb).ToArray
+        Next
+        Assert.That(Challenge_Level, [Is].EqualTo("G"))
+        For I As Integer = 0 To Limits("B").Length - 1
+            Assert.That(Limits("G")(I), [Is].GreaterThanOrEqualTo(Limits("B")(I)))
+        Next
+        Assert.That(Limits("G")(1), [Is].GreaterThan(Limits("B")(1)))
+    End Sub
+
+    <Test> Public Sub LevelStart_MakesTheBasesAndRunsTheFireworksToTheirEnd()
+        Init_LevelRules("E")
+        AniNon_NextLevel()
+        Assert.That(Main().House1.Image, [Is].SameAs(Bases(B_HouseA)(1, 1)))
+        Assert.That(Main().Gun2.Image, [Is].SameAs(Bases(B_Gun2)(2, 1)))
+        Assert.That({Bases(B_Gun1).NoOfImages, Bases(B_HouseB).NoOfImages}, [Is].EqualTo({3, 5}))
+        Assert.That({GunsLeft, HousesLeft}, [Is].EqualTo({3, 2}))
+        Assert.That(FireWorks)
+        FireworksRun()
+        Assert.That(FireWorks Or RunStop, [Is].False)
+        Assert.That(LiveGroups(3), [Is].EqualTo(0))
+    End Sub
+
+    <Test> Public Sub UFOLaunch_KeepsToTheLevelsLimits()
+        LevelOne("G")
+        Init_LevelRules("G")
+        For I As Integer = 1 To 20
+            UFO_Launch()
+        Next
+        Assert.That(LiveGroups(1), [Is].EqualTo(LevUFOs(1)))
+        Assert.That(LiveTypes(3), [Is].EqualTo(LevUFO3(1)))
+    End Sub
+
+    <Test> Public Sub LevelDone_StartsTheNextLevel_AndAfterTenTheGameEnds()
+        LevelOne()
+        NoOfUFOforLevel = 0
+        Tick()
+        Assert.That(Level, [Is].EqualTo(2))
+        StringAssert.StartsWith("Well done, level 2", Main().Lab_InfoBox.Text)
+        Level = 10 : NoOfUFOforLevel = 0 : FireWorks = False
+        Tick()
+        StringAssert.StartsWith("Fantastic, you have cleared all levels", Main().Lab_InfoBox.Text)
+    End Sub
+
+    <Test> Public Sub GameOver_ShowsTheFinalScoreAndPutsItInTheTrophyList()
+        UserName = "Ann"
+        C_INIputSK("Users", "List", "Ann:")
+        LevelOne()
+        Userscore = 345 : GunsLeft = 0
+        Tick()
+        StringAssert.Contains("All guns destroyed" & vbCr & "Final score 345", Main().Lab_InfoBox.Text)
+        Trophy_GetList()
+        Trophy_Split(0)
+        Assert.That({TrophyPlayer, CStr(TrophyScore)}, [Is].EqualTo({"Ann", "345"}))
+        Assert.That(Userscore, [Is].EqualTo(0))
+    End Sub
+
+    <Test> Public Sub MapDump_ShowsEachSpriteByItsCharacter()
+        LevelOne()
+        Dim Gun As Short = Gmatrix(3, 8).SpriteID
+        D_MatYes()
+        Dim Map As String = ""
+        For I As Integer = 1 To DebugCt
+            Map &= C_INIgetFSK("C:\Zenvodor.INI\##debug.ini", MsgBoxTitle, Format(I, "0000"), "") & vbLf
+        Next
+        StringAssert.Contains("03 : ", Map)
+        StringAssert.Contains(Format(Gun, "00") & "G " & Format(Gun, "00") & "G ", Map)
+    End Sub
+End Class
