@@ -10,7 +10,9 @@ Public Class GameTests
     <Test> Public Sub NewGame_GeniusGetsHarderLimitsThanBeginner()
         Dim Limits As New Collections.Generic.Dictionary(Of String, Short())
         For Each Choice As RadioButton In {Main().Rad_DiffB, Main().Rad_DiffG}
+            Menu_On(True)
             Menu_NewGame1()
+            Assert.That(Main().Pan_Menu.Visible And Main().Pan_Difficulty.Visible, "the difficulty is asked")
             Choice.Checked = True
             Limits(Choice.Tag) = LevUFOs.Concat(LevUFO3).Concat(LevUFO2).Concat(LevBomb).ToArray
         Next
