@@ -70,10 +70,13 @@ Public Class GameTests
         Assert.That(Userscore, [Is].EqualTo(0))
     End Sub
 
-    <Test> Public Sub MapDump_ShowsEachSpriteByItsCharacter()
+    <Test> Public Sub NoFreeSpriteSlot_DumpsTheMapWithEachSpriteByItsCharacter()
         LevelOne()
         Dim Gun As Short = Gmatrix(3, 8).SpriteID
-        D_MatYes()
+        For I As Short = 1 To SpritesMax
+            If Sprites(I) Is Nothing Then Sprites(I) = New Sprite(I, 4, 30, 30, 0, 0)
+        Next
+        AniNon_ID_Assign()
         Dim Map As String = ""
         For I As Integer = 1 To DebugCt
             Map &= C_INIgetFSK("C:\Zenvodor.INI\##debug.ini", MsgBoxTitle, Format(I, "0000"), "") & vbLf
