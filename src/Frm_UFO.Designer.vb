@@ -307,7 +307,7 @@ Partial Class Frm_UFO
         Me.Lab_Menu_PlayerName.ForeColor = System.Drawing.Color.Black
         Me.Lab_Menu_PlayerName.Location = New System.Drawing.Point(18, 17)
         Me.Lab_Menu_PlayerName.Name = "Lab_Menu_PlayerName"
-        Me.Lab_Menu_PlayerName.Size = New System.Drawing.Size(496, 49)
+        Me.Lab_Menu_PlayerName.Size = New System.Drawing.Size(496, 48)
         Me.Lab_Menu_PlayerName.TabIndex = 98
         Me.Lab_Menu_PlayerName.Text = "Smee"
         Me.Lab_Menu_PlayerName.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
