@@ -12,6 +12,7 @@ Module TrophyStuff 'separate from DOC stuff but manipulates its INI file
         Dim UserNo As Short
         Dim GameNo As Short
         Call User.UserListGet()
+        Array.Clear(TrophyList, 0, TrophyList.Length) 'no games left from the last reading
         NoOfGames = 0
         TrophyList(NoOfGames) = "00000000,Nobody,000,18 Mar 10"
         For UserNo = 0 To NumberOfUsers - 1

@@ -47,4 +47,20 @@ Public Class SettingsTests
         StringAssert.StartsWith("  2     150   Ann", Rows(3))
         StringAssert.StartsWith("  3      40   Ann", Rows(4))
     End Sub
+
+    <Test> Public Sub TrophyRoom_DropsARemovedPlayersScores()
+        C_INIputSK("Users", "List", "Ann:Bob:")
+        For Each Game As String In {"Ann 150", "Bob 900", "Bob 20", "Bob 30"}
+            UserName = Split(Game)(0) : Userscore = Split(Game)(1)
+            GameScorePut()
+        Next
+        Menu_Trophy()
+        User.UserListGet()
+        User.UserRemove()
+        UserName = "Ann" : Userscore = 60
+        GameScorePut()
+        Menu_Trophy()
+        Dim Rows = CType(LastDialog, Frm_TrophyRoom).Lst_Scores.Items.Cast(Of String)
+        Assert.That(Rows.Count(Function(Row) Row.Contains("Bob")), [Is].EqualTo(0))
+    End Sub
 End Class
