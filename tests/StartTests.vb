@@ -11,8 +11,11 @@ Public Class StartTests
     End Sub
 
     <Test> Public Sub Exit_KeepsTheWindowPositionAndTheGameForTheNextStart()
+        Main()
+        INI_File = MyINIfolder & "UFO.ini"
+        UserName = "Ann" : AniNon_GameRemove()
         Main().Location = New Point(123, 77)
-        UserName = "Ann" : Userscore = 42
+        Userscore = 42
         Main().But_Exit.PerformClick()
         Assert.That(Main().Location, [Is].EqualTo(New Point(123, 77)))
         Assert.That(C_INIgetSK("Ann Game", "Score", ""), [Is].EqualTo("42"))
