@@ -133,7 +133,7 @@ Module Common
     End Function
 
     Public Function Sright(ByVal Cstring As String, ByVal Num As Short) As String
-        Sright = Mid(Cstring, Len(Cstring) - Num)
+        Sright = Right(Cstring, Num)
     End Function
 
     Public Function Sleft(ByVal Cstring As String, ByVal Num As Short) As String

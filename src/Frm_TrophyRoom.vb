@@ -6,9 +6,9 @@ Public Class Frm_TrophyRoom
     Private Sub Options_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LocateSubForm(Frm_UFO, Me)
         Text = C_ShortINI.MsgBoxTitle & " : Trophy Room"
-        Dim ScrHdr As String = "      Score "
+        Dim ScrHdr As String = "    Score "
         Dim PlrHdr As String = "Player      "
-        Dim LevHdr As String = "Level      "
+        Dim LevHdr As String = "Level  "
         Dim DatHdr As String = "Date"
 
         'read up to top 20 scores - and display with date, any other info

@@ -43,9 +43,11 @@ Public Class SettingsTests
         Menu_Trophy()
         Dim Rows = CType(LastDialog, Frm_TrophyRoom).Lst_Scores.Items
         Assert.That(Rows.Count, [Is].EqualTo(5))
-        StringAssert.StartsWith("  1     900   Bob", Rows(2))
-        StringAssert.StartsWith("  2     150   Ann", Rows(3))
-        StringAssert.StartsWith("  3      40   Ann", Rows(4))
+        StringAssert.StartsWith(" 1    900   Bob", Rows(2))
+        StringAssert.StartsWith(" 2    150   Ann", Rows(3))
+        StringAssert.StartsWith(" 3     40   Ann", Rows(4))
+        Assert.That({Rows(2).IndexOf("900") + 3, Rows(2).IndexOf("Bob"), Rows(2).IndexOf("  2 ") + 2, Rows(2).IndexOf(Format(Now, "dd MMM yy"))},
+                    [Is].EqualTo({Rows(0).IndexOf("Score") + 5, Rows(0).IndexOf("Player"), Rows(0).IndexOf("Level") + 2, Rows(0).IndexOf("Date")}))
     End Sub
 
     <Test> Public Sub TrophyRoom_DropsARemovedPlayersScores()
