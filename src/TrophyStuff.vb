@@ -37,9 +37,7 @@ Module TrophyStuff 'separate from DOC stuff but manipulates its INI file
         For user = 0 To NoOfGames
             Call Trophy_Split(user)
             If Userscore >= TrophyScore Then
-                If user = 0 Then
-                    Return "You are ranked number" & Str(user + 1)
-                End If
+                Return "You are ranked number" & Str(user + 1)
             End If
         Next
         Return ""

@@ -57,15 +57,17 @@ Public Class GameTests
         StringAssert.StartsWith("Fantastic, you have cleared all levels", Main().Lab_InfoBox.Text)
     End Sub
 
-    <Test> Public Sub GameOver_ShowsTheFinalScoreAndPutsItInTheTrophyList()
+    <Test> Public Sub GameOver_ShowsTheFinalScoreAndRank_AndPutsItInTheTrophyList()
+        C_INIputSK("Users", "List", "Ann:Bob:")
+        UserName = "Bob" : Userscore = 900
+        GameScorePut()
         UserName = "Ann"
-        C_INIputSK("Users", "List", "Ann:")
         LevelOne()
         Userscore = 345 : GunsLeft = 0
         Tick()
-        StringAssert.Contains("All guns destroyed" & vbCr & "Final score 345", Main().Lab_InfoBox.Text)
+        StringAssert.Contains("All guns destroyed" & vbCr & "Final score 345" & vbCr & "You are ranked number 2", Main().Lab_InfoBox.Text)
         Trophy_GetList()
-        Trophy_Split(0)
+        Trophy_Split(1)
         Assert.That({TrophyPlayer, CStr(TrophyScore)}, [Is].EqualTo({"Ann", "345"}))
         Assert.That(Userscore, [Is].EqualTo(0))
     End Sub
