@@ -5,6 +5,7 @@ Module DebugStuff
     ''' </summary>
     Private DebugArray(2000) As String
     Private DebugPutCt As Short = 1
+    Private DebugKeyBase As Integer = 0 'entries written before the buffer last restarted
 
     Public Sub D_InfoDisplay(ByVal UserName As String, Optional ByVal Info As String = "")
 
@@ -54,7 +55,7 @@ Module DebugStuff
     End Sub
     Public Sub D_one(ByVal Title As String, ByVal Row As Short, ByVal Col As Short)
 
-        If (Debugging = False) Then Exit Sub 'logic6
+        If (Debug1 = False) And (Debugging = False) Then Exit Sub 'logic6
 
         ThisBlock = Gmatrix(Row, Col)
         If ThisBlock Is Nothing Then
@@ -63,13 +64,13 @@ Module DebugStuff
         Else
 
             Dim stype As String = ""
-            ThisSprite = Sprites(SpriteID)
+            ThisSprite = Sprites(ThisBlock.SpriteID)
 
             If ThisSprite Is Nothing Then
                 Debug_Store(Title & " @" & Row & "," & Col & " : ID=" & ThisBlock.SpriteID & " block exists but Sprites empty")
             Else
 
-                Select Case Type
+                Select Case ThisSprite.Type
                     Case 1
                         stype = "UFO1"
                     Case 4
@@ -103,10 +104,12 @@ Module DebugStuff
 
 
         ' The buffer is full at index 2000; it is flushed and the count restarts, so the next
-        ' entry goes to slot 1.
+        ' entry goes to slot 1 and its key follows on from the last one written.
         If Common.DebugCt = DebugArray.Length - 1 Then
             Debug_Put()
+            DebugKeyBase += DebugCt
             DebugCt = 0
+            DebugPutCt = 1
         End If
 
         Common.DebugCt += 1
@@ -121,14 +124,14 @@ Module DebugStuff
 
         Dim i As Short
         ' The "¬" line and the "0000" timestamp are written only on the first flush.
-        If DebugPutCt = 1 Then
+        If DebugPutCt = 1 And DebugKeyBase = 0 Then
             C_ShortINI.C_INIputFSK(DebugINI, C_ShortINI.MsgBoxTitle, "¬", "¬")
             C_ShortINI.C_INIputFSK(DebugINI, C_ShortINI.MsgBoxTitle, "0000", Format(Now, "dd MMM yy @ HH:mm"))
         End If
 
         ' Writes only entries stored since the last flush, under keys such as "0001".
         For i = DebugPutCt To Common.DebugCt
-            C_ShortINI.C_INIputFSK(DebugINI, C_ShortINI.MsgBoxTitle, Format(i, "0000"), DebugArray(i))
+            C_ShortINI.C_INIputFSK(DebugINI, C_ShortINI.MsgBoxTitle, Format(DebugKeyBase + i, "0000"), DebugArray(i))
         Next
 
         ' The next flush starts after the last entry written here.

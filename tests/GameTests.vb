@@ -79,11 +79,27 @@ Public Class GameTests
             If Sprites(I) Is Nothing Then Sprites(I) = New Sprite(I, 4, 30, 30, 0, 0)
         Next
         AniNon_ID_Assign()
-        Dim Map As String = ""
-        For I As Integer = 1 To DebugCt
-            Map &= C_INIgetFSK("C:\Zenvodor.INI\##debug.ini", MsgBoxTitle, Format(I, "0000"), "") & vbLf
-        Next
+        Dim Map As String = IO.File.ReadAllText("/Zenvodor.INI/##debug.ini")
         StringAssert.Contains("03 : ", Map)
         StringAssert.Contains(Format(Gun, "00") & "G " & Format(Gun, "00") & "G ", Map)
+    End Sub
+
+    <Test> Public Sub DebugLog_NamesACellsOwnSprite_AndKeepsEveryEntryPastAFullBuffer()
+        LevelOne()
+        Dim Shell As Short = Place(4, 20, 20, 1, 0)
+        Place(1, 25, 20, 0, 1)
+        D_OneYes("One", 20, 20)
+        Debug1 = True
+        D_All("All")
+        Do While DebugCt < 2000
+            Debug_Store("Filler")
+        Loop
+        Debug_Store("Past the full buffer")
+        Debug_Put()
+        Dim Log As String = IO.File.ReadAllText("/Zenvodor.INI/##debug.ini")
+        For Each Title As String In {"One", "All"}
+            StringAssert.Contains(Title & " @20,20 : ID=" & Shell & ": Type=4(Shell)", Log)
+        Next
+        StringAssert.Contains("=Past the full buffer", Log)
     End Sub
 End Class
