@@ -72,12 +72,17 @@ Public Class Frm_Help
             End If
             Do While Len(Info) > MaxWidth
                 ' Search back from MaxWidth + 1 for a space and drop it at the break. With
-                ' MaxWidth 70 and a space at 71, the first 70 characters are shown.
+                ' MaxWidth 70 and a space at 71, the first 70 characters are shown. With no space
+                ' the line breaks at MaxWidth.
                 For X As Short = MaxWidth + 1 To 1 Step -1
                     If Mid(Info, X, 1) = " " Then
                         ListBox1.Items.Add(Mid(Info, 1, X - 1))
                         Info = Mid(Info, X + 1)
                         Exit For
+                    End If
+                    If X = 1 Then
+                        ListBox1.Items.Add(Mid(Info, 1, MaxWidth))
+                        Info = Mid(Info, MaxWidth + 1)
                     End If
                 Next
             Loop
