@@ -355,8 +355,9 @@ Module Non_Animation
       Return Colors(Num)
    End Function
    Public Function AniNon_Color2Num(ByVal Dcolor As Color) As Short
-      ' Index 0 is never matched, and with duplicate colours the lowest index wins.
-      For X As Short = 1 To Colors.Length
+      ' Index 0 is never matched, and with duplicate colours the lowest index wins. A colour not in
+      ' the table gives 0.
+      For X As Short = 1 To Colors.Length - 1
          If Colors(X) = Dcolor Then Return X
       Next
    End Function
