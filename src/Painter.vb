@@ -47,19 +47,28 @@ Module Painter
                ' white extends past the shape.
                BL2 = New System.Drawing.Point(BLLocation.X + 20 * (PublicVariables.LayerColWidth + 1) + 4, BLLocation.Y - 20 * PublicVariables.LayerRowHeight - 4)
                Br = New LinearGradientBrush(TL1, BL2, PaintColor, Color.White)
-               PublicVariables.PanGame.CreateGraphics.FillEllipse(Br, New Rectangle(BL1, New Size(Width, Height)))
+               Using G As Graphics = PublicVariables.PanGame.CreateGraphics
+                  G.FillEllipse(Br, New Rectangle(BL1, New Size(Width, Height)))
+               End Using
+               Br.Dispose()
             Case 3
                'the image
                Dim Br2 As System.Drawing.SolidBrush
                Br2 = New SolidBrush(PaintColor)
-               PublicVariables.PanGame.CreateGraphics.FillEllipse(Br2, New Rectangle(BL1, New Size(Width, Height)))
+               Using G As Graphics = PublicVariables.PanGame.CreateGraphics
+                  G.FillEllipse(Br2, New Rectangle(BL1, New Size(Width, Height)))
+               End Using
+               Br2.Dispose()
             Case 2  'plain circle
                'the image
                Dim Br3 As System.Drawing.SolidBrush
                Br3 = New SolidBrush(PaintColor)
                ' The circle is 70% of the layer size and anchored at BL1, not centred. A 20-pixel
                ' cell gives a 14-pixel circle.
-               PublicVariables.PanGame.CreateGraphics.FillEllipse(Br3, New Rectangle(BL1, New Size(Width * 0.7, Height * 0.7)))
+               Using G As Graphics = PublicVariables.PanGame.CreateGraphics
+                  G.FillEllipse(Br3, New Rectangle(BL1, New Size(Width * 0.7, Height * 0.7)))
+               End Using
+               Br3.Dispose()
             Case Else
          End Select
       Next
@@ -100,7 +109,10 @@ Module Painter
                Width = BL2.X - BL1.X
                Height = BL2.Y - BL1.Y
                'the image
-               PublicVariables.PanGame.CreateGraphics.FillEllipse(Br, New Rectangle(BL1, New Size(Width, Height)))
+               Using G As Graphics = PublicVariables.PanGame.CreateGraphics
+                  G.FillEllipse(Br, New Rectangle(BL1, New Size(Width, Height)))
+               End Using
+               Br.Dispose()
             Next
          ' Only layer 0 is used, drawn as a single cell.
          Case 3
@@ -117,7 +129,10 @@ Module Painter
             TL2 = PointTranslator.TranslateToBL(BL2)
             Width = TL2.X - TL1.X
             Height = TL2.Y - TL1.Y
-            PublicVariables.PanGame.CreateGraphics.FillEllipse(Br2, New Rectangle(TL1, New Size(Width, Height)))
+            Using G As Graphics = PublicVariables.PanGame.CreateGraphics
+               G.FillEllipse(Br2, New Rectangle(TL1, New Size(Width, Height)))
+            End Using
+            Br2.Dispose()
          ' Layer offsets are ignored here. It uses FirstColor at Row, Col directly.
          Case 2
             'just one plain circle
@@ -130,7 +145,10 @@ Module Painter
             TL2 = PointTranslator.TranslateToBL(BL2)
             Width = TL2.X - TL1.X
             Height = TL2.Y - TL1.Y
-            PublicVariables.PanGame.CreateGraphics.FillEllipse(Br2, New Rectangle(TL1, New Size(Width * 0.7, Height * 0.7)))
+            Using G As Graphics = PublicVariables.PanGame.CreateGraphics
+               G.FillEllipse(Br2, New Rectangle(TL1, New Size(Width * 0.7, Height * 0.7)))
+            End Using
+            Br2.Dispose()
          Case Else
       End Select
    End Sub
@@ -151,7 +169,10 @@ Module Painter
       Br = New SolidBrush(PanColor)
       BL1 = PointTranslator.TranslateToBL(Location)
       ' The cell spans from 20 pixels above the translated point down to it.
-      PublicVariables.PanGame.CreateGraphics.FillRectangle(Br, New RectangleF(BL1.X, BL1.Y - 20, 20, 20))
+      Using G As Graphics = PublicVariables.PanGame.CreateGraphics
+         G.FillRectangle(Br, New RectangleF(BL1.X, BL1.Y - 20, 20, 20))
+      End Using
+      Br.Dispose()
 
    End Sub
    ''' <summary>
@@ -171,6 +192,9 @@ Module Painter
       WidthX = (ColF - ColS) * 20                  'Maybe minus the extra white space or not
       HeightY = (RowF - RowS) * 20                 'Maybe minus the extra white space or not
       ' The area extends HeightY pixels upward from the translated start point.
-      PublicVariables.PanGame.CreateGraphics.FillRectangle(Br, New RectangleF(BL2.X, BL2.Y - HeightY, WidthX, HeightY))
+      Using G As Graphics = PublicVariables.PanGame.CreateGraphics
+         G.FillRectangle(Br, New RectangleF(BL2.X, BL2.Y - HeightY, WidthX, HeightY))
+      End Using
+      Br.Dispose()
    End Sub
 End Module
