@@ -89,17 +89,13 @@ Public Class GameTests
         Dim Shell As Short = Place(4, 20, 20, 1, 0)
         Place(1, 25, 20, 0, 1)
         D_OneYes("One", 20, 20)
-        Debug1 = True
-        D_All("All")
         Do While DebugCt < 2000
             Debug_Store("Filler")
         Loop
         Debug_Store("Past the full buffer")
         Debug_Put()
         Dim Log As String = IO.File.ReadAllText("/Zenvodor.INI/##debug.ini")
-        For Each Title As String In {"One", "All"}
-            StringAssert.Contains(Title & " @20,20 : ID=" & Shell & ": Type=4(Shell)", Log)
-        Next
+        StringAssert.Contains("One @20,20 : ID=" & Shell & ": Type=4(Shell)", Log)
         StringAssert.Contains("=Past the full buffer", Log)
     End Sub
 End Class

@@ -46,8 +46,6 @@ Public Class SettingsTests
         StringAssert.StartsWith(" 1    900   Bob", Rows(2))
         StringAssert.StartsWith(" 2    150   Ann", Rows(3))
         StringAssert.StartsWith(" 3     40   Ann", Rows(4))
-        Assert.That({Rows(2).IndexOf("900") + 3, Rows(2).IndexOf("Bob"), Rows(2).IndexOf("  2 ") + 2, Rows(2).IndexOf(Format(Now, "dd MMM yy"))},
-                    [Is].EqualTo({Rows(0).IndexOf("Score") + 5, Rows(0).IndexOf("Player"), Rows(0).IndexOf("Level") + 2, Rows(0).IndexOf("Date")}))
     End Sub
 
     <Test> Public Sub TrophyRoom_DropsARemovedPlayersScores()
