@@ -117,7 +117,7 @@ Module Animate_Do_Common
 
         ' This is checked before the bounce, so a sprite above row 3 is removed rather than
         ' bounced.
-        If RowNew < 3 Then
+        If RowNew < MatrixMinR Then
             'left matrix area
             AniDo_Sprite_UnPaintKill()
             Exit Sub
@@ -178,12 +178,12 @@ Module Animate_Do_Common
     Public Function InDrawArea(Row As Short, Col As Short) As Boolean
 
         Select Case Col
-            Case Is < 0, Is > 35
+            Case Is < 0, Is > MatrixMaxC
                 Return False
         End Select
 
         Select Case Row
-            Case Is < 0, Is > 33
+            Case Is < 0, Is > MatrixMaxR
                 Return False
         End Select
 
@@ -200,12 +200,12 @@ Module Animate_Do_Common
     Public Function WithinMargin(Row As Short, Col As Short) As Boolean
 
         Select Case Col
-            Case Is < 5, Is > 35
+            Case Is < MatrixMinC, Is > MatrixMaxC
                 Return True
         End Select
 
         Select Case Row
-            Case Is < 3, Is > 33
+            Case Is < MatrixMinR, Is > MatrixMaxR
                 Return True
         End Select
 

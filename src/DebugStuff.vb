@@ -29,8 +29,8 @@ Module DebugStuff
         Debug_Store(Title & " sprites <<<")
 
         ' Only rows 3..33 and columns 5..35 are scanned, and only occupied cells are logged.
-        For R = 3 To 33
-            For C = 5 To 35
+        For R = MatrixMinR To MatrixMaxR
+            For C = MatrixMinC To MatrixMaxC
 
                 ThisBlock = Gmatrix(R, C)
                 If ThisBlock Is Nothing = False Then
@@ -178,7 +178,7 @@ Module DebugStuff
         s_line = "Map: "
         ' Every cell takes four characters ("000 " here), so the columns line up with the rows
         ' below.
-        For c = 0 To 40
+        For c = 0 To MatrixMaxCplus
             s_line = s_line & Format(c, "000") & " "
         Next
 
@@ -186,12 +186,12 @@ Module DebugStuff
 
 
         ' Rows run from 36 down to 0, so row 36 is printed first.
-        For R = 36 To 0 Step -1
+        For R = MatrixMaxRplus To 0 Step -1
             s_line = ""
             ' Despite its name, Empty becomes True when the row holds any block. Rows with no
             ' blocks are not logged.
             Empty = False
-            For c = 0 To 40
+            For c = 0 To MatrixMaxCplus
                 ThisBlock = Gmatrix(R, c)
                 If ThisBlock Is Nothing = True Then
                     s_line = s_line & "--- "
@@ -226,7 +226,7 @@ Module DebugStuff
         Next
 
         s_line = "Map: "
-        For c = 0 To 40
+        For c = 0 To MatrixMaxCplus
             s_line = s_line & Format(c, "000") & " "
         Next
 

@@ -313,11 +313,11 @@ Module Non_Animation
       'Row must be the vertical
       'Col must be the horizontal
       Select Case Col
-         Case Is < 0, Is > 35
+         Case Is < 0, Is > MatrixMaxC
             Return True
       End Select
       Select Case Row
-         Case Is < 0, Is > 33
+         Case Is < 0, Is > MatrixMaxR
             Return True
       End Select
       Return False

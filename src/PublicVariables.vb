@@ -1,8 +1,8 @@
 Module PublicVariables
 
     Public Const BlockSize = 20
-    Public Const MatrixMinR As Short = 3 'columns
-    Public Const MatrixMinC As Short = 5 'rows
+    Public Const MatrixMinR As Short = 3 'rows
+    Public Const MatrixMinC As Short = 5 'columns
     Public Const MatrixMaxC As Short = 35
     Public Const MatrixMaxR As Short = 33
     Public Const MatrixMaxCplus As Short = 40
