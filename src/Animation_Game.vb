@@ -19,7 +19,7 @@ Module Animation_Game
   Sub UFO_Launch()
     ' New UFOs stop once 12 or more sprites exist, and group 1 is held to the per-level count in
     ' LevUFOs.
-    If NoOfSprites >= 12 Then Exit Sub
+    If NoOfSprites >= NoOfSpritesMax Then Exit Sub
     If LiveGroups(1) >= LevUFOs(Level) Then Exit Sub
 
     Type = SelectUFOtype()
@@ -59,7 +59,7 @@ Module Animation_Game
   Private Sub AniGame_BombGo()
     Dim BombID As Short
 
-    If NoOfSprites > 12 Then Exit Sub
+    If NoOfSprites > NoOfSpritesMax Then Exit Sub
     If LiveGroups(4) >= LevBomb(Level) Then Exit Sub
 
     ' The bomb starts 4 rows below the UFO and one column to its right.
@@ -202,7 +202,7 @@ Module Animation_Game
   Private Sub PopP(ByVal BaseID As Short, ByVal Type As Short,
                 ByVal Base As PictureBox)
     ' Each cell is 20 pixels wide, so Left = 300 puts the base at column 15 of row 3.
-    Row = 3 : Col = CInt(Base.Left / 20)
+    Row = 3 : Col = CInt(Base.Left / BlockSize)
     AniDo_Sprite_New(Type, Row, Col, 0, 0, False)
     Bases(BaseID) = New BaseObject(BaseID, Base)
     ThisSprite.BaseID = BaseID
@@ -245,9 +245,9 @@ Module Animation_Game
     If ThisBase.Tag < 1 Then ThisBase.Pbox.Image = ThisBase.Image4Tag(1) : Exit Sub
     If SelectIt Then
       ThisBase.Pbox.Image = ThisBase.Image4Tag(2)
-      GunCol = CInt(ThisBase.Pbox.Left / 20)
+      GunCol = CInt(ThisBase.Pbox.Left / BlockSize)
       ' Rows count up from the bottom: Top = 700 gives 40 - 35 - 4 = 1.
-      GunRow = CInt(40 - (ThisBase.Pbox.Top / 20) - 4)
+      GunRow = CInt(40 - (ThisBase.Pbox.Top / BlockSize) - 4)
       If BaseID = OldBaseID Then Exit Sub
       ' The previously selected gun reverts to normal unless it is dead. OldBaseID 0 means none
       ' was selected.

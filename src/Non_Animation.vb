@@ -365,13 +365,13 @@ Module Non_Animation
       Dim ThePoint As Point
       ThePoint = PointTranslator.TranslateToTL(point)
       ' \ truncates toward zero in 20-pixel cells. For example, (45,130) gives column 2, row 6.
-      PublicVariables.Col = CShort(ThePoint.X \ 20)
-      PublicVariables.Row = CShort(ThePoint.Y \ 20)
+      PublicVariables.Col = CShort(ThePoint.X \ BlockSize)
+      PublicVariables.Row = CShort(ThePoint.Y \ BlockSize)
    End Sub
    Public Sub AniNon_GetBlockLocation(ByVal point As Point, ByRef BlockRow As Short, ByRef BlockCol As Short)
       Dim ThePoint As Point
       ThePoint = PointTranslator.TranslateToTL(point)
-      BlockCol = CShort(ThePoint.X \ 20)
-      BlockRow = CShort(ThePoint.Y \ 20)
+      BlockCol = CShort(ThePoint.X \ BlockSize)
+      BlockRow = CShort(ThePoint.Y \ BlockSize)
    End Sub
 End Module

@@ -30,9 +30,9 @@ Module Painter
          RowAdj = Row + PublicVariables.LayerRowOffset
          PaintColor = Non_Animation.AniNon_Num2Color(PublicVariables.LayerColorCode)
          ' For example, column 3 with a layer offset of 1 gives ColAdj 4, which is x 80.
-         TL1 = New System.Drawing.Point(ColAdj * 20, RowAdj * 20)
+         TL1 = New System.Drawing.Point(ColAdj * BlockSize, RowAdj * BlockSize)
          BL1 = TL1
-         Location = New System.Drawing.Point(TL1.X + 20 * PublicVariables.LayerColWidth, TL1.Y + 20 * PublicVariables.LayerRowHeight)
+         Location = New System.Drawing.Point(TL1.X + BlockSize * PublicVariables.LayerColWidth, TL1.Y + BlockSize * PublicVariables.LayerRowHeight)
          BL1 = PointTranslator.TranslateToBL(BL1)
          BL2 = PointTranslator.TranslateToBL(Location)
          Width = BL2.X - BL1.X
@@ -45,7 +45,7 @@ Module Painter
                TL1 = BLLocation
                ' The gradient ends one cell wider than the layer plus 4 pixels, so the fade toward
                ' white extends past the shape.
-               BL2 = New System.Drawing.Point(BLLocation.X + 20 * (PublicVariables.LayerColWidth + 1) + 4, BLLocation.Y - 20 * PublicVariables.LayerRowHeight - 4)
+               BL2 = New System.Drawing.Point(BLLocation.X + BlockSize * (PublicVariables.LayerColWidth + 1) + 4, BLLocation.Y - BlockSize * PublicVariables.LayerRowHeight - 4)
                Br = New LinearGradientBrush(TL1, BL2, PaintColor, Color.White)
                Using G As Graphics = PublicVariables.PanGame.CreateGraphics
                   G.FillEllipse(Br, New Rectangle(BL1, New Size(Width, Height)))
@@ -98,12 +98,12 @@ Module Painter
                ColAdj = Col + PublicVariables.LayerColOffset
                RowAdj = Row + PublicVariables.LayerRowOffset
                PaintColor = Non_Animation.AniNon_Num2Color(PublicVariables.LayerColorCode)
-               TL1 = New System.Drawing.Point(ColAdj * 20, RowAdj * 20)
+               TL1 = New System.Drawing.Point(ColAdj * BlockSize, RowAdj * BlockSize)
                BL1 = PointTranslator.TranslateToBL(TL1)
-               TL2 = New System.Drawing.Point(BL1.X + 20 * (PublicVariables.LayerColWidth + 1) + 4, BL1.Y - 20 * PublicVariables.LayerRowHeight - 4)
+               TL2 = New System.Drawing.Point(BL1.X + BlockSize * (PublicVariables.LayerColWidth + 1) + 4, BL1.Y - BlockSize * PublicVariables.LayerRowHeight - 4)
                Br = New LinearGradientBrush(BL1, TL2, PaintColor, Color.White)
                BL1 = TL1
-               Location = New System.Drawing.Point(TL1.X + 20 * PublicVariables.LayerColWidth, TL1.Y + 20 * PublicVariables.LayerRowHeight)
+               Location = New System.Drawing.Point(TL1.X + BlockSize * PublicVariables.LayerColWidth, TL1.Y + BlockSize * PublicVariables.LayerRowHeight)
                BL1 = PointTranslator.TranslateToBL(BL1)
                BL2 = PointTranslator.TranslateToBL(Location)
                Width = BL2.X - BL1.X
@@ -121,10 +121,10 @@ Module Painter
             ColAdj = Col + PublicVariables.LayerColOffset
             RowAdj = Row + PublicVariables.LayerRowOffset
             PaintColor = Non_Animation.AniNon_Num2Color(PublicVariables.LayerColorCode)
-            Location = New System.Drawing.Point(ColAdj * 20, RowAdj * 20)
+            Location = New System.Drawing.Point(ColAdj * BlockSize, RowAdj * BlockSize)
             Br2 = New SolidBrush(PaintColor)
             BL1 = Location
-            BL2 = New System.Drawing.Point(Location.X + 20, Location.Y + 20)
+            BL2 = New System.Drawing.Point(Location.X + BlockSize, Location.Y + BlockSize)
             TL1 = PointTranslator.TranslateToBL(BL1)
             TL2 = PointTranslator.TranslateToBL(BL2)
             Width = TL2.X - TL1.X
@@ -137,10 +137,10 @@ Module Painter
          Case 2
             'just one plain circle
             PaintColor = Non_Animation.AniNon_Num2Color(PublicVariables.ThisStype.FirstColor)
-            Location = New System.Drawing.Point(Col * 20, Row * 20)
+            Location = New System.Drawing.Point(Col * BlockSize, Row * BlockSize)
             Br2 = New SolidBrush(PaintColor)
             BL1 = Location
-            BL2 = New System.Drawing.Point(Location.X + 20, Location.Y + 20)
+            BL2 = New System.Drawing.Point(Location.X + BlockSize, Location.Y + BlockSize)
             TL1 = PointTranslator.TranslateToBL(BL1)
             TL2 = PointTranslator.TranslateToBL(BL2)
             Width = TL2.X - TL1.X
@@ -165,12 +165,12 @@ Module Painter
       Dim BL1 As Point
       Dim Location As Point
       Dim Br As SolidBrush
-      Location = New System.Drawing.Point(Col * 20, Row * 20)
+      Location = New System.Drawing.Point(Col * BlockSize, Row * BlockSize)
       Br = New SolidBrush(PanColor)
       BL1 = PointTranslator.TranslateToBL(Location)
       ' The cell spans from 20 pixels above the translated point down to it.
       Using G As Graphics = PublicVariables.PanGame.CreateGraphics
-         G.FillRectangle(Br, New RectangleF(BL1.X, BL1.Y - 20, 20, 20))
+         G.FillRectangle(Br, New RectangleF(BL1.X, BL1.Y - BlockSize, BlockSize, BlockSize))
       End Using
       Br.Dispose()
 
@@ -186,11 +186,11 @@ Module Painter
       Dim Location As Point
       Dim BL2 As Point
       Dim Br As SolidBrush
-      Location = New System.Drawing.Point(ColS * 20, RowS * 20) 'Maybe add some white space around or not
+      Location = New System.Drawing.Point(ColS * BlockSize, RowS * BlockSize) 'Maybe add some white space around or not
       BL2 = PointTranslator.TranslateToBL(Location)
       Br = New SolidBrush(ColorP)
-      WidthX = (ColF - ColS) * 20                  'Maybe minus the extra white space or not
-      HeightY = (RowF - RowS) * 20                 'Maybe minus the extra white space or not
+      WidthX = (ColF - ColS) * BlockSize                  'Maybe minus the extra white space or not
+      HeightY = (RowF - RowS) * BlockSize                 'Maybe minus the extra white space or not
       ' The area extends HeightY pixels upward from the translated start point.
       Using G As Graphics = PublicVariables.PanGame.CreateGraphics
          G.FillRectangle(Br, New RectangleF(BL2.X, BL2.Y - HeightY, WidthX, HeightY))
