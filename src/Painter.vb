@@ -39,7 +39,7 @@ Module Painter
          Height = BL2.Y - BL1.Y
          'the image
          Select Case PublicVariables.LayerDrawCode
-            Case 1  'rounded shape with a colour fade
+            Case K_PaintEllipse  'rounded shape with a colour fade
                'the image
                BLLocation = PointTranslator.TranslateToBL(TL1)
                TL1 = BLLocation
@@ -51,7 +51,7 @@ Module Painter
                   G.FillEllipse(Br, New Rectangle(BL1, New Size(Width, Height)))
                End Using
                Br.Dispose()
-            Case 3
+            Case K_PaintBlob
                'the image
                Dim Br2 As System.Drawing.SolidBrush
                Br2 = New SolidBrush(PaintColor)
@@ -59,7 +59,7 @@ Module Painter
                   G.FillEllipse(Br2, New Rectangle(BL1, New Size(Width, Height)))
                End Using
                Br2.Dispose()
-            Case 2  'plain circle
+            Case K_PaintSmallBlob  'plain circle
                'the image
                Dim Br3 As System.Drawing.SolidBrush
                Br3 = New SolidBrush(PaintColor)
@@ -91,7 +91,7 @@ Module Painter
       Dim Height As Integer
       'THIS BIT MUST MATCH ThisStype_Paint + ThisSprite_Paint
       Select Case PublicVariables.ThisStype.FirstDrawCode
-         Case 1
+         Case K_PaintEllipse
             For LayerNo As Short = 0 To PublicVariables.ThisStype.NoOfLayers - 1
                'get the line data
                PublicVariables.ThisStype.Layer_Get(LayerNo)
@@ -115,7 +115,7 @@ Module Painter
                Br.Dispose()
             Next
          ' Only layer 0 is used, drawn as a single cell.
-         Case 3
+         Case K_PaintBlob
             'just one shape
             PublicVariables.ThisStype.Layer_Get(0)
             ColAdj = Col + PublicVariables.LayerColOffset
@@ -134,7 +134,7 @@ Module Painter
             End Using
             Br2.Dispose()
          ' Layer offsets are ignored here. It uses FirstColor at Row, Col directly.
-         Case 2
+         Case K_PaintSmallBlob
             'just one plain circle
             PaintColor = Non_Animation.AniNon_Num2Color(PublicVariables.ThisStype.FirstColor)
             Location = New System.Drawing.Point(Col * BlockSize, Row * BlockSize)

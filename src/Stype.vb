@@ -91,14 +91,14 @@ Public Class Stype
     Public ReadOnly Property FirstColor() As Short
 
         Get
-            Return Layersval(0, 1)
+            Return Layersval(0, K_PicC)
         End Get
 
     End Property
     Public ReadOnly Property FirstDrawCode() As Short
 
         Get
-            Return Layersval(0, 0)
+            Return Layersval(0, K_PicD)
         End Get
 
     End Property
