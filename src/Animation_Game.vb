@@ -226,9 +226,9 @@ Module Animation_Game
     ' final image. A gun with 3 images dies on its second hit (Tag 1 to 2 to 3).
     Bases(BaseID).Tag += 1
     Select Case BaseID
-      Case 1 To 3 : AniGame_GunUpdate(BaseID, False)
+      Case B_Gun1 To B_Gun3 : AniGame_GunUpdate(BaseID, False)
         If Bases(BaseID).Tag < 0 Then GunsLeft -= 1 : AniDo_Sprite_UnPaintKill()
-      Case 4 To 5 : AniGame_HouseUpdate(BaseID)
+      Case B_HouseA To B_HouseB : AniGame_HouseUpdate(BaseID)
         If Bases(BaseID).Tag < 0 Then HousesLeft -= 1 : AniDo_Sprite_UnPaintKill()
     End Select
   End Sub

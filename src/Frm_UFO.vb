@@ -187,19 +187,19 @@ Public Class Frm_UFO
     Private Sub Gun1_Click(ByVal NewGun As Object, ByVal e As System.EventArgs) Handles Gun1.Click
         If Common.RunStop Then Exit Sub
         If FireWorks Then Exit Sub
-        AniGame_GunUpdate(1, True)
+        AniGame_GunUpdate(B_Gun1, True)
 
     End Sub
     Private Sub Gun2_Click(ByVal NewGun As Object, ByVal e As System.EventArgs) Handles Gun2.Click
         If Common.RunStop Then Exit Sub
         If FireWorks Then Exit Sub
-        AniGame_GunUpdate(2, True)
+        AniGame_GunUpdate(B_Gun2, True)
 
     End Sub
     Private Sub Gun3_Click(ByVal NewGun As Object, ByVal e As System.EventArgs) Handles Gun3.Click
         If Common.RunStop Then Exit Sub
         If FireWorks Then Exit Sub
-        AniGame_GunUpdate(3, True)
+        AniGame_GunUpdate(B_Gun3, True)
 
     End Sub
 

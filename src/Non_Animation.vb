@@ -210,12 +210,12 @@ Module Non_Animation
       AniNon_ClearGridAndSprites()
       Ani_Game_BasesCreate()
       'get the sprites from the previos game
-      AniNon_Load1(1)
-      AniNon_Load1(2)
-      AniNon_Load1(3)
+      AniNon_Load1(B_Gun1)
+      AniNon_Load1(B_Gun2)
+      AniNon_Load1(B_Gun3)
 
-      AniNon_Load1(4)
-      AniNon_Load1(5)
+      AniNon_Load1(B_HouseA)
+      AniNon_Load1(B_HouseB)
       AniNon_BaseImagesSet()
       For SpriteID As Short = 1 To PublicVariables.SpritesMax
          C_ShortINI.C_INIputgetK("get", (SpriteID), Info, "")
@@ -251,11 +251,11 @@ Module Non_Animation
    End Sub
    Private Sub AniNon_BaseImagesSet()
       'now with the bases in place we can create the images
-      AniGame_GunUpdate(1, False)        'creating Gun image 1
-      AniGame_GunUpdate(2, True)        'creating Gun image 2
-      AniGame_GunUpdate(3, False)        'creating Gun image 3
-      AniGame_HouseUpdate(4)      'creating House image
-      AniGame_HouseUpdate(5)      'creating House image
+      AniGame_GunUpdate(B_Gun1, False)        'creating Gun image 1
+      AniGame_GunUpdate(B_Gun2, True)        'creating Gun image 2
+      AniGame_GunUpdate(B_Gun3, False)        'creating Gun image 3
+      AniGame_HouseUpdate(B_HouseA)      'creating House image
+      AniGame_HouseUpdate(B_HouseB)      'creating House image
    End Sub
    Public Sub AniNon_NextLevel()
 
