@@ -19,7 +19,7 @@ Public Class Frm_UFO
         ' The folder is created before the stored form position is read from it.
         C_CreateMyINIfolder()
         C_INIgetFormPosn(Me, MsgBoxTitle)
-        Me.Text = MsgBoxTitle & "  Vsn 4.3"
+        Me.Text = MsgBoxTitle & Version
         User.Initialise(Me)
         User.LastUserGet()
         Menu_On(True)

@@ -1,10 +1,5 @@
 Module menu
 
-#Disable Warning IDE1006 ' Naming Styles
-    Public Const HelpAbout = "[About]"
-    Public Const HelpRules = "[Rules]"
-    Public InfoID As String
-#Enable Warning IDE1006 ' Naming Styles
     '------------------------------------------------------
     'Summary: Open main menu
     '------------------------------------------------------
