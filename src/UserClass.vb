@@ -48,7 +48,7 @@ Public Class UserClass
     End Function
 
     Public Function PassOK(ByVal User As String) As Boolean
-        If User = "Nobody" Then Return True
+        If User = Nobody Then Return True
         Call GetPass(User) 'get the password from the user.ini
         If Passwd = "" Then Return Corrupt(User)
         If AskPass(User, M_Pass, T_Verify) Then
@@ -85,7 +85,7 @@ Public Class UserClass
 
     Private Function AskPass(ByVal User As String, ByVal Mess As String, ByVal Title As String) As Boolean
         With GetInput
-            .Initialise(Caller, Mess, 12, 4, True, Title)
+            .Initialise(Caller, Mess, 12, Q_Password, True, Title)
             Call Launch_SubFormS(Caller, GetInput)
             If Q_Answer = "" Then Return False
             Return True
@@ -95,13 +95,13 @@ Public Class UserClass
     Private Sub GetPass(ByVal User As String)
         'gets the encrypted password from the user's INI file and decodes it to give 'passwd'
         Passwd = Crypt(C_ShortINI.C_INIgetSK(User, "Dat", ""))
-        If User = "Admin" Then
+        If User = AdminUser Then
             If Passwd = "" Then Passwd = "admin"
         End If
     End Sub
 
     Private Sub PutPass(ByVal User As String, ByVal Passwd As String)
-        If User = "Nobody" Then Exit Sub
+        If User = Nobody Then Exit Sub
         Call C_ShortINI.C_INIputSK(User, "Dat", Crypt(Passwd))
     End Sub
 
@@ -134,7 +134,7 @@ Public Class UserClass
     End Sub
 
     Public Sub LastUserGet()
-        UserName = C_ShortINI.C_INIgetSK("Users", "Last", "Nobody")
+        UserName = C_ShortINI.C_INIgetSK("Users", "Last", Nobody)
     End Sub
 
     Public Sub LastUserPut()
@@ -153,15 +153,15 @@ Public Class UserClass
     End Sub
 
     Public Function UserNoneMsg(Optional ByVal Message As String = "") As Boolean
-        If UserName = "Nobody" Then
+        If UserName = Nobody Then
             MsgBox("User name is set to 'Nobody'." & vbCr & _
              "No information will be saved." & vbCr & Message, MsgBoxStyle.Exclamation, C_ShortINI.MsgBoxTitle & " Warning")
         End If
-        Return UserName = "Nobody"
+        Return UserName = Nobody
     End Function
 
     Public Function UserNone() As Boolean
-        Return UserName = "Nobody"
+        Return UserName = Nobody
     End Function
 
     Public Sub UserInfoPut()
@@ -215,7 +215,7 @@ Public Class UserClass
 
     Public Function AdminModeOn() As Boolean
         If AdminModeV Then Return True
-        AdminModeV = PassOK("Admin")
+        AdminModeV = PassOK(AdminUser)
         Return AdminModeV
     End Function
 
