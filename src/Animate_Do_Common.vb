@@ -15,7 +15,7 @@ Module Animate_Do_Common
         If PublicVariables.LiveTypes([Type]) > 2 Then
             Exit Sub
         End If
-        Com_Sound("shoot")
+        Com_Sound(K_Soundshoot)
         Col = CShort(LaunchCol + 1)
         Row = LaunchRow
 

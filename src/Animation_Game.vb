@@ -72,7 +72,7 @@ Module Animation_Game
     End Select
     If Not InDrawArea(Row, Col) Then Exit Sub 'but pref drops in drawing area
 
-    Com_Sound("bombdrop")
+    Com_Sound(K_Soundbombdrop)
     RowP = Row : ColP = Col
     ThisSprite.BombLive = True
     ' Keep the UFO's ID now, because AniDo_Sprite_New makes ThisSprite the bomb, and Origin links
@@ -125,7 +125,7 @@ Module Animation_Game
         ' disappeared.
         RowR = Row : ColR = Col
         AniDo_Move(Row, Col)
-        If Sprites(FireWorkID) Is Nothing Then FirePhase += 1 : Com_Sound("explode")
+        If Sprites(FireWorkID) Is Nothing Then FirePhase += 1 : Com_Sound(K_SoundExplode)
 
       Case 2
         ' The eight fragments cover every neighbouring direction and cycle through types 5 to 8.

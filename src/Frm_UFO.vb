@@ -110,10 +110,10 @@ Public Class Frm_UFO
                             ThisSprite.Hit = False
                             AniDo_Move(Row, Col)
                         Case 8
-                            Com_Sound("explode")
+                            Com_Sound(K_SoundExplode)
                             Ani_Game_BaseHit()
                         Case Else          ' generate fireworks
-                            Com_Sound("explode")
+                            Com_Sound(K_SoundExplode)
                             AniDo_Sprite_UnPaintKill()
                             AniGame_Bang_Launch(Row, Col)
                     End Select
@@ -145,7 +145,7 @@ Public Class Frm_UFO
         If HousesLeft < 1 Then Reason = "All houses destroyed" : Return (True)
     End Function
     Sub ShowGameOver()
-        Com_Sound("fog")
+        Com_Sound(K_SoundFog)
         ' The message is built before GameScorePut and before the score is reset.
         AniNon_ShowInfoPanel("Game over" & Chr(13) & Reason & Chr(13) & "Final score " & User_ScoreAdd(0) & Chr(13) & Trophy_GetRank())
         AniNon_GameRemove()

@@ -271,11 +271,11 @@ Module Non_Animation
          ' Above 10 the game ends here with the loop left stopped. Level 1 starts with no panel.
          ' This case must come before "Is > 1".
          Case Is > 10
-            Com_Sound("fog")
+            Com_Sound(K_SoundFog)
             AniNon_ShowInfoPanel("Fantastic, you have cleared all levels" + vbCr + "Final score " + User_ScoreAdd(0) + vbCr + "" + TrophyStuff.Trophy_GetRank)
             Exit Sub
          Case Is > 1
-            Com_Sound("levelup")
+            Com_Sound(K_Soundlevelup)
             AniNon_ShowInfoPanel("Well done, level " + CStr(Level) + " about to start")
       End Select
       AniNon_ClearGridAndSprites()
