@@ -168,7 +168,7 @@ Module DebugStuff
     End Sub
     Public Sub D_Mat()
         Dim R As Short, c As Short
-        Dim Empty As Boolean
+        Dim RowHasBlocks As Boolean
 
         If Debugging = False Then Exit Sub
 
@@ -188,9 +188,8 @@ Module DebugStuff
         ' Rows run from 36 down to 0, so row 36 is printed first.
         For R = MatrixMaxRplus To 0 Step -1
             s_line = ""
-            ' Despite its name, Empty becomes True when the row holds any block. Rows with no
-            ' blocks are not logged.
-            Empty = False
+            ' Rows with no blocks are not logged.
+            RowHasBlocks = False
             For c = 0 To MatrixMaxCplus
                 ThisBlock = Gmatrix(R, c)
                 If ThisBlock Is Nothing = True Then
@@ -204,22 +203,22 @@ Module DebugStuff
                         ' slot is Nothing.
                         Case 0
                             s_line = s_line & Format(ThisBlock.SpriteID, "00") & "# "
-                            Empty = True
+                            RowHasBlocks = True
                         Case Else
                             If Sprites(ThisBlock.SpriteID) Is Nothing Then
                                 s_line = s_line & Format(ThisBlock.SpriteID, "00") & "? "
-                                Empty = True
+                                RowHasBlocks = True
                             Else
                                 Type = Sprites(ThisBlock.SpriteID).Type
                                 s_line = s_line & Format(ThisBlock.SpriteID, "00") & SpriteXlate(Type) & " "
-                                Empty = True
+                                RowHasBlocks = True
                             End If
                     End Select
 
                 End If
             Next
 
-            If Empty = True Then
+            If RowHasBlocks = True Then
                 Debug_Store(Format(R, "00") & " : " & s_line)
             End If
 

@@ -3,7 +3,7 @@ Public Class Frm_TrophyRoom
     ''' <summary>
     ''' Courier New is monospaced, so the fixed-width padding lines the columns up under the header.
     ''' </summary>
-    Private Sub Options_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_TrophyRoom_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LocateSubForm(Frm_UFO, Me)
         Text = C_ShortINI.MsgBoxTitle & " : Trophy Room"
         Dim ScrHdr As String = "    Score "

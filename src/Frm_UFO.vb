@@ -214,7 +214,7 @@ Public Class Frm_UFO
         ' Clicking the "on" picture passes False, which turns sound off.
         Menu_SoundOn2Off_Flip((False))
     End Sub
-    Private Sub But_SoundOn2On_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles But_SoundOff2On.Click
+    Private Sub But_SoundOff2On_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles But_SoundOff2On.Click
         Menu_SoundOn2Off_Flip(True)
     End Sub
     Private Sub But_Menu_Trophy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles But_Menu_Trophy.Click

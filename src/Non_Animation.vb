@@ -210,12 +210,12 @@ Module Non_Animation
       AniNon_ClearGridAndSprites()
       Ani_Game_BasesCreate()
       'get the sprites from the previos game
-      AniNon_Load1(B_Gun1)
-      AniNon_Load1(B_Gun2)
-      AniNon_Load1(B_Gun3)
+      AniNon_BaseLoad(B_Gun1)
+      AniNon_BaseLoad(B_Gun2)
+      AniNon_BaseLoad(B_Gun3)
 
-      AniNon_Load1(B_HouseA)
-      AniNon_Load1(B_HouseB)
+      AniNon_BaseLoad(B_HouseA)
+      AniNon_BaseLoad(B_HouseB)
       AniNon_BaseImagesSet()
       For SpriteID As Short = 1 To PublicVariables.SpritesMax
          C_ShortINI.C_INIputgetK("get", (SpriteID), Info, "")
@@ -243,7 +243,7 @@ Module Non_Animation
       AniNon_MarginsDraw()
       AniNon_GameRun(True)
    End Sub
-   Private Sub AniNon_Load1(ByVal BaseID As Short)
+   Private Sub AniNon_BaseLoad(ByVal BaseID As Short)
       Dim BaseInfo As String = ""
       ' "¬" is used when a base key is missing.
       C_ShortINI.C_INIputgetK("get", (BaseID + 100), BaseInfo, "¬")
