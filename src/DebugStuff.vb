@@ -24,7 +24,7 @@ Module DebugStuff
         Dim C As Short, R As Short
 
         ' Debug1 allows one dump only, because it is reset to False below.
-        If (Debug1 = False) And (Debugging = False) Then Exit Sub 'logic6
+        If (Debug1 = False) And (Debugging = False) Then Exit Sub
 
         Debug_Store(Title & " sprites <<<")
 
@@ -55,7 +55,7 @@ Module DebugStuff
     End Sub
     Public Sub D_one(ByVal Title As String, ByVal Row As Short, ByVal Col As Short)
 
-        If (Debug1 = False) And (Debugging = False) Then Exit Sub 'logic6
+        If (Debug1 = False) And (Debugging = False) Then Exit Sub
 
         ThisBlock = Gmatrix(Row, Col)
         If ThisBlock Is Nothing Then
@@ -94,7 +94,7 @@ Module DebugStuff
     End Sub
     Public Sub Debug(ByVal Title As String, ByVal Data As String)
 
-        If (Debug1 = False) And (Debugging = False) Then Exit Sub 'logic6
+        If (Debug1 = False) And (Debugging = False) Then Exit Sub
 
         Debug_Store(Title & ":" & Data)
         Debug1 = False
