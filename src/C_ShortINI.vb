@@ -41,9 +41,8 @@ Module C_ShortINI
 
     ' This writes a timestamp and reads it back, aborting if the file cannot be written.
     TimeStamp = Now()
-    Sect = "test" : Key = "test" : Data = "test"
+    Sect = "test" : Key = "test"
     C_INIputSK(Sect, Key, TimeStamp)
-    Key = "test" : Sect = "test"
     Data = C_INIgetSK(Sect, Key, "")
     If Data <> TimeStamp Then C_Abort("Cannot write to " & INI_File)
 
@@ -52,7 +51,6 @@ Module C_ShortINI
     ' A missing version key reads as 0, so a new or older file is deleted and started afresh.
     If TimeStamp <> 1 Then 'Completely reset INI file
       C_File_Delete(INI_File)
-      Sect = "Main" : Key = "INI vsn" : Data = 1
       ' This write recreates the file after the delete.
       C_INIputSK(Sect, Key, 1) 'Write something so correct folder is created
     End If
