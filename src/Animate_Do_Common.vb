@@ -19,8 +19,8 @@ Module Animate_Do_Common
         Col = CShort(LaunchCol + 1)
         Row = LaunchRow
 
-        TargetMinusLaunchCol = CShort(TargetCol - Col)
-        TargetMinusLaunchRow = CShort(TargetRow - Row)
+        TargetMinusLaunchCol = TargetCol - Col
+        TargetMinusLaunchRow = TargetRow - Row
 
         If Signed2UnsignedShort(TargetMinusLaunchCol) > Signed2UnsignedShort(TargetMinusLaunchRow) Then
             ColInc = 100
@@ -77,8 +77,8 @@ Module Animate_Do_Common
             ThisSprite.ColFract += ColInc
             ColNew = CInt(ThisSprite.ColFract / 100)
         Else
-            RowNew = CShort(Row + RowInc)
-            ColNew = CShort(Col + ColInc)
+            RowNew = Row + RowInc
+            ColNew = Col + ColInc
         End If
 
         ThisSprite.RowInc = RowInc

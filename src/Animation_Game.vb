@@ -37,11 +37,11 @@ Module Animation_Game
     Gmatrix.Sprite_Create(Row, Col)
   End Sub
 
-  Private Function SelectUFOtype()
+  Private Function SelectUFOtype() As Short
     ' Type 3 is chosen until its per-level quota is filled, then type 2, and type 1 otherwise.
-    If LiveTypes(3) < LevUFO3(Level) Then Return CShort(3)
-    If LiveTypes(2) < LevUFO2(Level) Then Return CShort(2)
-    Return CShort(1)
+    If LiveTypes(3) < LevUFO3(Level) Then Return 3
+    If LiveTypes(2) < LevUFO2(Level) Then Return 2
+    Return 1
   End Function
 
   '..no of times per run that this sub is called. Must be same as no of morphs!!

@@ -212,7 +212,7 @@ Public Class Frm_UFO
     End Sub
     Private Sub But_SoundOn2Off_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles But_SoundOn2Off.Click
         ' Clicking the "on" picture passes False, which turns sound off.
-        Menu_SoundOn2Off_Flip((False))
+        Menu_SoundOn2Off_Flip(False)
     End Sub
     Private Sub But_SoundOff2On_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles But_SoundOff2On.Click
         Menu_SoundOn2Off_Flip(True)
