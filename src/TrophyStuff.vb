@@ -33,11 +33,11 @@ Module TrophyStuff 'separate from DOC stuff but manipulates its INI file
     Public Function Trophy_GetRank() As String
         If Userscore = 0 Then Return ""
         Trophy_GetList()
-        Dim user As Short
-        For user = 0 To NoOfGames
-            Call Trophy_Split(user)
+        Dim EntryNo As Short
+        For EntryNo = 0 To NoOfGames
+            Call Trophy_Split(EntryNo)
             If Userscore >= TrophyScore Then
-                Return "You are ranked number" & Str(user + 1)
+                Return "You are ranked number" & Str(EntryNo + 1)
             End If
         Next
         Return ""
