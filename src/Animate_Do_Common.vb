@@ -90,9 +90,9 @@ Module Animate_Do_Common
 
 #Region "AniDo_Move"
     Public Sub AniDo_Move(Row As Short, Col As Short)
-        ' Types 11 and above are bombs and are not moved here.
+        ' Types 11 and above are the guns and houses, which never move.
         If ThisSprite.Type >= 11 Then
-            Exit Sub 'a bomb
+            Exit Sub 'a base
         End If
 
         ' A NoOfMoves of 99 or more never counts down. Lower values remove the sprite when they
